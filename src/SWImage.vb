@@ -62,19 +62,19 @@ Public Class SWImage
 
 
                 ' An argument starting with ">" sets the input folder. Every ">" in it is removed,
-                ' and a trailing backslash is added so file names can be appended directly.
+                ' and a trailing folder separator is added so file names can be appended directly.
                 If Microsoft.VisualBasic.Left(ccmd, 1) = ">" Then
                     InputDir = ccmd.Replace(">", "")
-                    If Not InputDir.EndsWith("\") Then
-                        InputDir += "\"
+                    If Not InputDir.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+                        InputDir += System.IO.Path.DirectorySeparatorChar
                     End If
                 End If
 
                 ' An argument starting with "<" sets the output folder, handled the same way.
                 If Microsoft.VisualBasic.Left(ccmd, 1) = "<" Then
                     OutputDir = ccmd.Replace("<", "")
-                    If Not OutputDir.EndsWith("\") Then
-                        OutputDir += "\"
+                    If Not OutputDir.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+                        OutputDir += System.IO.Path.DirectorySeparatorChar
                     End If
                 End If
 
@@ -215,7 +215,7 @@ Public Class SWImage
                     ' This is the subfolder relative to the input folder, in lowercase. Example:
                     ' InputDir "c:\cad\" and file "C:\CAD\sub\a.sldprt" give "sub\".
                     Dim fromdir As String = System.IO.Path.GetDirectoryName(passfull).ToLower.Replace(InputDir.ToLower, "").Trim
-                    If fromdir.Length > 0 Then fromdir += "\"
+                    If fromdir.Length > 0 Then fromdir += System.IO.Path.DirectorySeparatorChar
                     returnTXT = OutputDir & fromdir & System.IO.Path.GetFileName(passfull) & ".FAIL.TXT"
                     If Not System.IO.Directory.Exists(OutputDir & fromdir) Then
                         MkDir(OutputDir & fromdir)
@@ -248,7 +248,7 @@ Public Class SWImage
                 Dim returnPIC As String = OutputDir & System.IO.Path.GetFileName(passfull) + "." & saveas.Text
                 If ChkMIDS.Checked Then
                     Dim fromdir As String = System.IO.Path.GetDirectoryName(passfull).ToLower.Replace(InputDir.ToLower, "").Trim
-                    If fromdir.Length > 0 Then fromdir += "\"
+                    If fromdir.Length > 0 Then fromdir += System.IO.Path.DirectorySeparatorChar
                     returnPIC = OutputDir & fromdir & System.IO.Path.GetFileName(passfull) & "." & saveas.Text
                     If Not System.IO.Directory.Exists(OutputDir & fromdir) Then
                         MkDir(OutputDir & fromdir)
@@ -301,8 +301,8 @@ Public Class SWImage
     Private Sub cmdSelInput_Click(sender As System.Object, e As System.EventArgs) Handles cmdSelInput.Click
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             InputDir = FolderBrowserDialog1.SelectedPath
-            If Not InputDir.EndsWith("\") Then
-                InputDir += "\"
+            If Not InputDir.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+                InputDir += System.IO.Path.DirectorySeparatorChar
             End If
             LabInputDir.Text = InputDir
             LabInputDir.ForeColor = Color.Black
@@ -312,8 +312,8 @@ Public Class SWImage
     Private Sub cmdSelOutput_Click(sender As System.Object, e As System.EventArgs) Handles cmdSelOutput.Click
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             OutputDir = FolderBrowserDialog1.SelectedPath
-            If Not OutputDir.EndsWith("\") Then
-                OutputDir += "\"
+            If Not OutputDir.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+                OutputDir += System.IO.Path.DirectorySeparatorChar
             End If
             LabOutput.Text = OutputDir
             LabOutput.ForeColor = Color.Black
