@@ -214,8 +214,7 @@ Public Class SWImage
                 If ChkMIDS.Checked Then
                     ' This is the subfolder relative to the input folder, in lowercase. Example:
                     ' InputDir "c:\cad\" and file "C:\CAD\sub\a.sldprt" give "sub\".
-                    Dim fromdir As String = System.IO.Path.GetDirectoryName(passfull).ToLower.Replace(InputDir.ToLower, "").Trim
-                    If fromdir.Length > 0 Then fromdir += System.IO.Path.DirectorySeparatorChar
+                    Dim fromdir As String = (System.IO.Path.GetDirectoryName(passfull) & System.IO.Path.DirectorySeparatorChar).ToLower.Replace(InputDir.ToLower, "").Trim
                     returnTXT = OutputDir & fromdir & System.IO.Path.GetFileName(passfull) & ".FAIL.TXT"
                     If Not System.IO.Directory.Exists(OutputDir & fromdir) Then
                         MkDir(OutputDir & fromdir)
@@ -247,8 +246,7 @@ Public Class SWImage
                 ' The source extension is kept. Example: "a.sldprt" with JPG gives "a.sldprt.JPG".
                 Dim returnPIC As String = OutputDir & System.IO.Path.GetFileName(passfull) + "." & saveas.Text
                 If ChkMIDS.Checked Then
-                    Dim fromdir As String = System.IO.Path.GetDirectoryName(passfull).ToLower.Replace(InputDir.ToLower, "").Trim
-                    If fromdir.Length > 0 Then fromdir += System.IO.Path.DirectorySeparatorChar
+                    Dim fromdir As String = (System.IO.Path.GetDirectoryName(passfull) & System.IO.Path.DirectorySeparatorChar).ToLower.Replace(InputDir.ToLower, "").Trim
                     returnPIC = OutputDir & fromdir & System.IO.Path.GetFileName(passfull) & "." & saveas.Text
                     If Not System.IO.Directory.Exists(OutputDir & fromdir) Then
                         MkDir(OutputDir & fromdir)
