@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the built program as the README starts it, makes stand-in documents, and drives the
 ''' program's window with xdotool.
@@ -23,25 +25,28 @@ Friend Module Batch
         End Using
     End Sub
 
-    Function Start(ParamArray args As String()) As Process
+    ''' <summary>Starts the program as the README does, runs the steps on it, and ends it.</summary>
+    Sub Drive(steps As Action(Of Process), ParamArray args As String())
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SWImage.exe") & """ """ & String.Join(""" """, args) & """")
         info.UseShellExecute = False
         info.EnvironmentVariables("MONO_IOMAP") = "all"
-        Return Process.Start(info)
-    End Function
-
-    ''' <summary>Runs the program on folder's in/ and out/ and waits for it to exit by itself.</summary>
-    Sub Run(folder As String, ParamArray switches As String())
-        Using program As Process = Start({">" & folder & "in", "<" & folder & "out"}.Concat(switches).ToArray())
-            Dim exited As Boolean = program.WaitForExit(60000)
-            Close(program)
-            Assert.True(exited, "the program did not exit by itself")
+        Using program As Process = Process.Start(info)
+            Try
+                steps(program)
+            Finally
+                If Not program.HasExited Then program.Kill()
+                program.WaitForExit()
+            End Try
         End Using
     End Sub
 
-    Sub Close(program As Process)
-        If Not program.HasExited Then program.Kill()
-        program.WaitForExit()
+    ''' <summary>Runs the program on folder's in/ and out/ and waits for it to exit by itself.</summary>
+    Sub Run(folder As String, ParamArray switches As String())
+        Drive(AddressOf ExitsByItself, {">" & folder & "in", "<" & folder & "out"}.Concat(switches).ToArray())
+    End Sub
+
+    Sub ExitsByItself(program As Process)
+        Assert.True(program.WaitForExit(60000), "the program did not exit by itself")
     End Sub
 
     Function XDo(ParamArray args As String()) As String
@@ -58,7 +63,7 @@ Friend Module Batch
     ''' <summary>Waits for a window whose title matches the pattern and gives its id.</summary>
     Function Window(pattern As String) As String
         For tries As Integer = 1 To 300
-            Dim found As String = XDo("search", "--name", "'" & pattern & "'")
+            Dim found As String = XDo("search", "--name", """" & pattern & """")
             If found.Length > 0 Then Return found.Split(ControlChars.Lf)(0)
             Threading.Thread.Sleep(100)
         Next
