@@ -77,6 +77,16 @@ Friend Module Batch
         XDo("mousemove", "--window", form, CStr(x * CInt(size(0)) \ 512), CStr(y * CInt(size(1)) \ 474), "click", "--repeat", CStr(clicks), "--delay", "100", "1")
     End Sub
 
+    ''' <summary>Presses the Process button (its middle in the designed layout).</summary>
+    Sub PressProcess()
+        Click(462, 431)
+    End Sub
+
+    ''' <summary>Ticks or unticks the List Only box.</summary>
+    Sub ToggleListOnly()
+        Click(433, 400)
+    End Sub
+
     ''' <summary>Presses OK on the message box that is shown.</summary>
     Sub PressOK()
         XDo("mousemove", "--window", Window("^OK$"), "5", "5", "click", "1")
