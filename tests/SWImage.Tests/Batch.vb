@@ -60,10 +60,10 @@ Friend Module Batch
         End Using
     End Function
 
-    ''' <summary>Waits for a window whose title matches the pattern and gives its id.</summary>
+    ''' <summary>Waits for a mapped window whose title matches the pattern and gives its id: a click sent before it is mapped is lost.</summary>
     Function Window(pattern As String) As String
         For tries As Integer = 1 To 300
-            Dim found As String = XDo("search", "--name", """" & pattern & """")
+            Dim found As String = XDo("search", "--onlyvisible", "--name", """" & pattern & """")
             If found.Length > 0 Then Return found.Split(ControlChars.Lf)(0)
             Threading.Thread.Sleep(100)
         Next
