@@ -31,7 +31,7 @@ Public Class SWImage
                     Case "+sldprt", "-sldprt"
                         chksldprt.Checked = IIf(Microsoft.VisualBasic.Left(ccmd, 1) = "+", True, False)
 
-                    Case "+sldasn", "-sldasn"
+                    Case "+sldasm", "-sldasm"
                         chksldasm.Checked = IIf(Microsoft.VisualBasic.Left(ccmd, 1) = "+", True, False)
 
                     Case "+ftf", "-ftf"
@@ -116,9 +116,10 @@ Public Class SWImage
             End If
 
             ' This runs only after the document manager exists, because processing needs swDocMgr.
-            ' PerformClick runs the whole batch before the form closes.
+            ' The handler is called directly, as PerformClick does nothing before the form is shown.
+            ' It runs the whole batch before the form closes.
             If automateme Then
-                cmdProcess.PerformClick()
+                cmdProcess_Click(cmdProcess, System.EventArgs.Empty)
                 Me.Close()
             End If
 
@@ -148,6 +149,7 @@ Public Class SWImage
 
             If chkListOnly.Checked And Not Alwaysload Then Return True
 
+            If Not IsNothing(Preview.Image) Then Preview.Image.Dispose()
             Preview.Image = Nothing
 
             If limit <= 0 And Not Alwaysload Then

@@ -27,9 +27,9 @@ Public Class OptionTests
         Document(folder & "in/a.sldprt", Color.Red)
         Document(folder & "in/b.sldasm", Color.Red)
         Document(folder & "in/c.slddrw", Color.Red)
-        Run(folder, "-sldprt", "png", "process")
+        Run(folder, "-sldprt", "-sldasm", "png", "process")
         Assert.False(File.Exists(folder & "out/a.sldprt.PNG"))
-        Assert.True(File.Exists(folder & "out/b.sldasm.PNG"))
+        Assert.False(File.Exists(folder & "out/b.sldasm.PNG"))
         Assert.True(File.Exists(folder & "out/c.slddrw.PNG"))
     End Sub
 
